@@ -6,7 +6,7 @@ Imports System.Web.UI.HtmlControls
 Imports Cylaza.Mediware.CAS.Domain
 
 
-Partial Class Physiotherapy_PhysiotherapyRequests
+Public Partial Class Physiotherapy_PhysiotherapyRequests
     Inherits System.Web.UI.Page
 #Region "Controls"
     Protected WithEvents ScriptManager1 As System.Web.UI.ScriptManager

@@ -15,6 +15,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class physiotherapy_physiotherapyrequests_aspx
         Inherits Global.Physiotherapy_PhysiotherapyRequests
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These are shared fields. The string resource and the dependency list are read once per

@@ -30,7 +30,7 @@ Public Class GenFunction
     ''' </summary>
     Public Sub RunScript(ByVal page As Page, ByVal script As String, ByVal onLoad As Boolean)
         If onLoad Then
-            script = "$(function () {" & vbLf & script & vbLf & "});"
+            script = "$(function () {" & vbLf & script & vbLf & "})"
         End If
         ScriptManager.RegisterStartupScript(page, page.GetType(), Guid.NewGuid().ToString(), script & ";" & vbLf, True)
     End Sub

@@ -102,7 +102,7 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
         Dim last As Integer = 0
         For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(text, System.Text.RegularExpressions.Regex.Escape(filter), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             result.Append(HttpUtility.HtmlEncode(text.Substring(last, m.Index - last)))
-            result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(filter)).Append("</span>")
+            result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(m.Value)).Append("</span>")
             last = m.Index + m.Length
         Next
         result.Append(HttpUtility.HtmlEncode(text.Substring(last)))

@@ -128,10 +128,12 @@ Public Class PageTests
         browser.PostBack("btnSearch", "", "txtFdate", "", "txtTdate", "")
         Assert.Contains("ShowError('Warning','Please select any searching criteria')", browser.Page)
 
+        browser.UpdatePanel = "UpdatePanel1"
         browser.PostBack("btnSearch", "", "txtFdate", Day(0), "txtTdate", Day(7), "txtPtName", "NOBODY")
-        Assert.Contains("ShowError('Warning','No requests found')", browser.Page)
-        Assert.DoesNotContain("Please select any searching criteria", browser.Page)
-        Assert.Contains("No records found.", browser.Page)
+        Dim startup As String = String.Concat(Regex.Matches(browser.Page, "\|scriptStartupBlock\|ScriptContentNoTags\|([^|]*)\|").Cast(Of Match).Select(Function(m) m.Groups(1).Value))
+        Assert.Equal("$(function () {" & vbLf & "ShowError('Warning','No requests found');" & vbLf & "});" & vbLf &
+            "$(function () {" & vbLf & "DatePickerDesign();" & vbLf & "});" & vbLf, startup)
+        Assert.Contains("No records found.", Regex.Match(browser.Page, "\|updatePanel\|updTable\|.*", RegexOptions.Singleline).Value)
     End Sub
 
     <Fact>

@@ -11,6 +11,8 @@ Public Class Browser
     Private ReadOnly client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer})
     Public Page As String
     Public Address As Uri
+    ''' <summary>Where set, postbacks are partial ones of this UpdatePanel, as the page's script makes them.</summary>
+    Public UpdatePanel As String
 
     Public Function Open(ByVal path As String) As String
         Return Keep(client.GetAsync(Root & path).Result)
@@ -28,7 +30,14 @@ Public Class Browser
         For i As Integer = 0 To changes.Length - 1 Step 2
             form(changes(i)) = changes(i + 1)
         Next
-        Return Keep(client.PostAsync(Root & PagePath, New FormUrlEncodedContent(form)).Result)
+        Dim request As New HttpRequestMessage(HttpMethod.Post, Root & PagePath)
+        If UpdatePanel IsNot Nothing Then
+            form("ScriptManager1") = UpdatePanel & "|" & target
+            form("__ASYNCPOST") = "true"
+            request.Headers.Add("X-MicrosoftAjax", "Delta=true")
+        End If
+        request.Content = New FormUrlEncodedContent(form)
+        Return Keep(client.SendAsync(request).Result)
     End Function
 
     Public Function PostJson(ByVal path As String, ByVal json As String) As String

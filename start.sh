@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
-# Serves the Physiotherapy Requests page on this machine: a PostgreSQL cluster of its own (port
-# 5499, as in src/Web.config), the build, fastcgi-mono-server4 on src/ and nginx on 127.0.0.1:$PORT.
+# Serves the Physiotherapy Requests page on this machine: a PostgreSQL cluster of its own, the
+# build, fastcgi-mono-server4 on src/ and nginx on 127.0.0.1:$PORT.
 # With a command after it (./start.sh dotnet test tests), runs that command while all is up;
 # without one, serves until stopped. It stops what it started when it ends.
 set -euo pipefail
@@ -10,6 +10,7 @@ FASTCGI_PORT=${FASTCGI_PORT:-9080}
 PGDATA=${PGDATA:-/tmp/physio-db}
 RUN=/tmp/physio-$PORT
 PG=/usr/lib/postgresql/15/bin
+PGPORT=5499 # as in src/Web.config
 SITE=$PWD/src
 pids=()
 
@@ -25,10 +26,10 @@ if [ ! -f "$PGDATA/PG_VERSION" ]; then
     fresh=1
 fi
 runuser -u postgres -- $PG/pg_ctl -D "$PGDATA" -l "$PGDATA/server.log" -w start \
-    -o "-p 5499 -k /tmp -c listen_addresses=127.0.0.1" >/dev/null
+    -o "-p $PGPORT -k /tmp -c listen_addresses=127.0.0.1" >/dev/null
 if [ -n "${fresh:-}" ]; then
-    psql -q -h 127.0.0.1 -p 5499 -U postgres -c "CREATE DATABASE physio"
-    psql -q -h 127.0.0.1 -p 5499 -U postgres -d physio -v ON_ERROR_STOP=1 < db/schema.sql
+    psql -q -h 127.0.0.1 -p $PGPORT -U postgres -c "CREATE DATABASE physio"
+    psql -q -h 127.0.0.1 -p $PGPORT -U postgres -d physio -v ON_ERROR_STOP=1 < db/schema.sql
 fi
 
 dotnet build src/App.vbproj -nologo -v q

@@ -26,7 +26,9 @@ Public Class GenFunction
 
     ''' <summary>
     ''' Runs the script in the browser after this response, on a full or a partial postback. With
-    ''' onLoad the script runs inside a function once the page has loaded; without it, at once.
+    ''' onLoad the script is the body of a function run once the page has loaded, so a return in it,
+    ''' such as the grid's "return false;" on paging, ends only that function. Without onLoad the
+    ''' script runs at once.
     ''' </summary>
     Public Sub RunScript(ByVal page As Page, ByVal script As String, ByVal onLoad As Boolean)
         If onLoad Then

@@ -852,8 +852,7 @@ Namespace ASP
             ' StrConv needs a string, so a DBNull physiotherapist renders as an empty cell instead
             ' of failing the row bind.
             If Not IsDBNull(item("PHYSIODOCTOR")) Then
-                Dim physioItem As Object = container.DataItem
-                physioDoctor = StrConv(physioItem("PHYSIODOCTOR"), VbStrConv.ProperCase)
+                physioDoctor = StrConv(item("PHYSIODOCTOR"), VbStrConv.ProperCase)
             Else
                 physioDoctor = ""
             End If
@@ -984,20 +983,17 @@ Namespace ASP
         Public Sub __DataBinding__control56(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As ImageButton = CType(sender, ImageButton)
             Dim container As IDataItemContainer = CType(target.BindingContainer, IDataItemContainer)
-            Dim phyCodeItem As Object = container.DataItem
+            Dim item As Object = container.DataItem
             ' The attribute names are rendered as written, but HTML treats them
             ' case-insensitively. Client script sees them as data-phycode, data-pdcode and
             ' data-name.
-            CType(target, IAttributeAccessor).SetAttribute("data-PhyCode", Convert.ToString(phyCodeItem("PHYSIOCODE"), CultureInfo.CurrentCulture))
-            Dim pdCodeItem As Object = container.DataItem
-            CType(target, IAttributeAccessor).SetAttribute("data-Pdcode", Convert.ToString(pdCodeItem("Pd_Code"), CultureInfo.CurrentCulture))
-            Dim nameItem As Object = container.DataItem
-            CType(target, IAttributeAccessor).SetAttribute("data-Name", Convert.ToString(nameItem("PTC_PTNAME"), CultureInfo.CurrentCulture))
-            Dim argumentItem As Object = container.DataItem
+            CType(target, IAttributeAccessor).SetAttribute("data-PhyCode", Convert.ToString(item("PHYSIOCODE"), CultureInfo.CurrentCulture))
+            CType(target, IAttributeAccessor).SetAttribute("data-Pdcode", Convert.ToString(item("Pd_Code"), CultureInfo.CurrentCulture))
+            CType(target, IAttributeAccessor).SetAttribute("data-Name", Convert.ToString(item("PTC_PTNAME"), CultureInfo.CurrentCulture))
             ' Clicking the button raises the grid's RowCommand with CommandName "Copy" and this
             ' PHYSIOCODE as the argument. The same code is also exposed as data-PhyCode for client
             ' script.
-            target.CommandArgument = Convert.ToString(argumentItem("PHYSIOCODE"), CultureInfo.CurrentCulture)
+            target.CommandArgument = Convert.ToString(item("PHYSIOCODE"), CultureInfo.CurrentCulture)
         End Sub
 
         <DebuggerNonUserCode()>

@@ -28,12 +28,12 @@ Public Class PhysioBLL
 
     ''' <summary>
     ''' One row per procedure of a physiotherapy request, ordered by patient and requesting doctor.
-    ''' onDateQuery is a run of AND conditions and otherQuery one condition without AND, both on
+    ''' criteriaQuery is a run of AND conditions and dateQuery one condition without AND, both on
     ''' the tables PHYSIOTHERAPY, PATIENT, DOCTOR (the requesting doctor) and
     ''' Physiotherapy_Procedure; either may be empty.
     ''' </summary>
-    Public Function SearchPhysioRequests(ByVal onDateQuery As String, ByVal otherQuery As String) As DataTable
-        If otherQuery.Trim().Length > 0 Then otherQuery = " AND " & otherQuery
+    Public Function SearchPhysioRequests(ByVal criteriaQuery As String, ByVal dateQuery As String) As DataTable
+        If dateQuery.Trim().Length > 0 Then dateQuery = " AND " & dateQuery
         Return Fill("SELECT PHYSIOTHERAPY.PHYSIOCODE AS ""PHYSIOCODE"", PHYSIOTHERAPY.PT_NO AS ""PT_NO"", PATIENT.PTC_PTNAME AS ""PTC_PTNAME""," &
             " PHYSIOTHERAPY.PAT_TYPE AS ""PAT_TYPE"", PHYSIOTHERAPY.DO_CODE AS ""DO_CODE"", DOCTOR.DOC_NAME AS ""REQDOCTOR""," &
             " PHYSIOTHERAPY.PHY_REQDATE AS ""PHY_REQDATE"", PHYSIOTHERAPY.PHYSIO_DOCODE AS ""PHYSIO_DOCODE"", PHYSIODOCTOR.DOC_NAME AS ""PHYSIODOCTOR""," &
@@ -43,7 +43,7 @@ Public Class PhysioBLL
             " JOIN Physiotherapy_Procedure ON Physiotherapy_Procedure.PHYSIOCODE = PHYSIOTHERAPY.PHYSIOCODE" &
             " JOIN PROCEDURES ON PROCEDURES.PD_CODE = Physiotherapy_Procedure.PD_CODE" &
             " LEFT JOIN DOCTOR PHYSIODOCTOR ON PHYSIODOCTOR.DO_CODE = PHYSIOTHERAPY.PHYSIO_DOCODE" &
-            " WHERE 1 = 1 " & onDateQuery & otherQuery &
+            " WHERE 1 = 1 " & criteriaQuery & dateQuery &
             " ORDER BY PHYSIOTHERAPY.PT_NO, PHYSIOTHERAPY.DO_CODE, PHYSIOTHERAPY.PHYSIOCODE, Physiotherapy_Procedure.PD_CODE")
     End Function
 End Class

@@ -126,28 +126,28 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
 
     Private Sub SearchRequest()
         Dim dt As New DataTable
-        Dim onDateQuery As String
-        Dim otherQuery As String
+        Dim criteriaQuery As String
+        Dim dateQuery As String
         Dim objPBAL As New PhysioBLL
-        onDateQuery = ""
-        otherQuery = ""
+        criteriaQuery = ""
+        dateQuery = ""
         Dim objGenFx As New GenFunction
 
         Try
             If Me.DrpType.SelectedValue = "I" Then
-                onDateQuery += "  AND PHYSIOTHERAPY.PAT_TYPE = 'I' "
+                criteriaQuery += "  AND PHYSIOTHERAPY.PAT_TYPE = 'I' "
             ElseIf Me.DrpType.SelectedValue = "O" Then
-                onDateQuery += "  AND PHYSIOTHERAPY.PAT_TYPE = 'O' "
+                criteriaQuery += "  AND PHYSIOTHERAPY.PAT_TYPE = 'O' "
             End If
 
             If Me.txtPtName.Value.Trim.Length > 0 Then
-                onDateQuery += "  and PATIENT.PTC_PTNAME like '%" + Me.txtPtName.Value.Trim.ToUpper.Replace("'", "''") + "%' "
+                criteriaQuery += "  and PATIENT.PTC_PTNAME like '%" + Me.txtPtName.Value.Trim.ToUpper.Replace("'", "''") + "%' "
             End If
 
             If Me.txtPtNo.Value.Trim.Length > 0 Then
                 Dim objPatientBll As New PatientBLL
                 Me.txtPtNo.Value = objPatientBll.PatientNumberConvert(Me.txtPtNo.Value.Trim())
-                onDateQuery += "  and PHYSIOTHERAPY.PT_NO = '" + Me.txtPtNo.Value.Trim.ToUpper.Replace("'", "''") + "' "
+                criteriaQuery += "  and PHYSIOTHERAPY.PT_NO = '" + Me.txtPtNo.Value.Trim.ToUpper.Replace("'", "''") + "' "
             End If
             Dim fromDate As DateTime
             Dim toDate As DateTime
@@ -156,7 +156,7 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
 
                     If fromDate < toDate Then
 
-                        otherQuery += " Physiotherapy_Procedure.Phy_Date Between To_Date('" + fromDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "','dd/MM/yyyy') And To_Date('" + toDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "','dd/MM/yyyy') "
+                        dateQuery += " Physiotherapy_Procedure.Phy_Date Between To_Date('" + fromDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "','dd/MM/yyyy') And To_Date('" + toDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "','dd/MM/yyyy') "
                     Else
                         objGenFx.RunScript(Me, "ShowError('Warning','From date should be less than to date ')", False)
                         Me.txtFdate.Focus()
@@ -189,15 +189,15 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
             End If
 
             If Me.txtDoctor.Value.Trim.Length > 0 Then
-                onDateQuery += " and  DOCTOR.DOC_NAME like '%" + Me.txtDoctor.Value.Trim.ToUpper.Replace("'", "''") + "%' "
+                criteriaQuery += " and  DOCTOR.DOC_NAME like '%" + Me.txtDoctor.Value.Trim.ToUpper.Replace("'", "''") + "%' "
             End If
 
             If Me.DrpPhyDoctor.SelectedIndex > 0 Then
-                onDateQuery += " and  PHYSIOTHERAPY.PHYSIO_DOCODE = '" + Me.DrpPhyDoctor.SelectedValue.Trim.Replace("'", "''") + "' "
+                criteriaQuery += " and  PHYSIOTHERAPY.PHYSIO_DOCODE = '" + Me.DrpPhyDoctor.SelectedValue.Trim.Replace("'", "''") + "' "
             End If
-            If onDateQuery.Trim().Length > 0 Or otherQuery.Length > 0 Then
+            If criteriaQuery.Trim().Length > 0 Or dateQuery.Length > 0 Then
 
-                dt = objPBAL.SearchPhysioRequests(onDateQuery, otherQuery)
+                dt = objPBAL.SearchPhysioRequests(criteriaQuery, dateQuery)
             Else
                 objGenFx.RunScript(Me, "ShowError('Warning','Please select any searching criteria');", False)
 
@@ -211,7 +211,7 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
                         dt.Columns.Add("Duplicate")
                         dt.Columns.Add("Slno")
                         Dim cptno As String = ""
-                        Dim cDodocde As String = ""
+                        Dim cDoCode As String = ""
                         Dim cnt As Integer = 0
                         Dim cnt1 As Integer = 0
                         Dim slno As Integer = 1
@@ -233,7 +233,7 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
                                 drr("Duplicate") = "N"
                                 drr("Slno") = "0"
                                 slno += 1
-                            ElseIf cptno <> drr("PT_NO").ToString() Or (cptno = drr("PT_NO").ToString() And cDodocde <> drr("DO_CODE").ToString()) Then
+                            ElseIf cptno <> drr("PT_NO").ToString() Or (cptno = drr("PT_NO").ToString() And cDoCode <> drr("DO_CODE").ToString()) Then
                                 drr("Duplicate") = "Y"
                                 drr("Slno") = slno
                                 newrow.ItemArray = drr.ItemArray
@@ -247,7 +247,7 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
                             End If
 
                             cptno = CType(drr("PT_NO"), String)
-                            cDodocde = CType(drr("DO_CODE"), String)
+                            cDoCode = CType(drr("DO_CODE"), String)
                             cnt1 += 1
                         Next
                         dt.AcceptChanges()

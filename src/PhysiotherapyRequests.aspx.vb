@@ -212,7 +212,6 @@ Public Partial Class Physiotherapy_PhysiotherapyRequests
                         dt.Columns.Add("Slno")
                         Dim cptno As String = ""
                         Dim cDoCode As String = ""
-                        Dim cnt As Integer = 0
                         Dim cnt1 As Integer = 0
                         Dim slno As Integer = 1
                         Dim newrow As DataRow
